@@ -1,0 +1,14 @@
+Namespace My
+
+    Partial Friend Class MyApplication
+
+        Private Sub MyApplication_UnhandledException(sender As Object, e As Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs) Handles Me.UnhandledException
+            ' A blank line separates the message from the stack trace.
+            My.Forms.fError.tError.Text = e.Exception.Message.ToString() & vbCrLf & vbCrLf & e.Exception.StackTrace.ToString()
+            ' Modal, so this handler waits until the user closes the error window.
+            My.Forms.fError.ShowDialog()
+        End Sub
+
+    End Class
+
+End Namespace
