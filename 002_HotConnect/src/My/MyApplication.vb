@@ -7,6 +7,8 @@ Namespace My
             My.Forms.fError.tError.Text = e.Exception.Message.ToString() & vbCrLf & vbCrLf & e.Exception.StackTrace.ToString()
             ' Modal, so this handler waits until the user closes the error window.
             My.Forms.fError.ShowDialog()
+            ' "Continue" goes on; only "End" ends the program.
+            e.ExitApplication = False
         End Sub
 
     End Class
