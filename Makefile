@@ -3,9 +3,21 @@
 # make example: runs the SecuLib example.
 OUT := 002_HotConnect/src/bin/Debug/net48
 XUNIT := $(HOME)/.nuget/packages/xunit.runner.console/2.9.3/tools/net452/xunit.console.exe
+STUBS := $(CURDIR)/stubs
+# The installation that HotConnect looks for: LOCALPATH in Mono's registry, pointing at the stand-ins.
+REG := /etc/mono/registry/LocalMachine/software/docuware/docuware/500
 export MONO_IOMAP := all
+export LD_LIBRARY_PATH := $(STUBS)/bin:$(LD_LIBRARY_PATH)
+export PATH := $(STUBS)/bin:$(PATH)
 
-build:
+stubs:
+	mkdir -p stubs/bin $(REG)
+	gcc -O2 -shared -fPIC -o stubs/bin/libkernel32.so stubs/kernel32/kernel32.c
+	gcc -O2 -shared -fPIC -o stubs/bin/libdwtk.so stubs/dwtk/dwtk.c -Lstubs/bin -lkernel32 -Wl,-rpath,'$$ORIGIN'
+	gcc -O2 -shared -fPIC -o stubs/bin/libuser32.so stubs/user32/user32.c -lX11 -lpthread
+	printf '<values>\n<value name="LOCALPATH" type="string">%s</value>\n</values>\n' '$(STUBS)/bin' > $(REG)/values.xml
+
+build: stubs
 	dotnet build 002_HotConnect/tests/Tests.vbproj -nologo -v q
 	dotnet build 001_SecuLib/example/SecuLibExample.vbproj -nologo -v q
 
@@ -18,4 +30,4 @@ run: build
 example: build
 	mono 001_SecuLib/example/bin/Debug/net48/SecuLibExample.exe
 
-.PHONY: build test run example
+.PHONY: stubs build test run example
