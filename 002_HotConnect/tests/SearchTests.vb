@@ -1,13 +1,10 @@
 Imports System.IO
 
 Public Class SearchTests
-    Private ReadOnly Adf As String = Path.Combine(Path.GetTempPath(), "hc-test-invoices.adf")
+    Private ReadOnly Adf As String = WriteAdf()
     Private ReadOnly Log As String = Path.GetTempFileName()
 
     Public Sub New()
-        File.WriteAllLines(Adf, {"[DN31]", "displayname=Invoices", "[DOCS]", "count=5",
-            "1=12,4711,13,Jones,20,P-100,30,2023", "2=12,4712,13,Smith,20,P-100,30,2024", "3=12,4713,13,Jones,20,P-200,30,2024",
-            "4=12,4714,13,Miller,20,P-200,30,2024", "5=12,4715,13,Miller,20,P-200,30,2023"})
         Environment.SetEnvironmentVariable("DWTK_LOG", Log)
     End Sub
 

@@ -12,4 +12,14 @@ Module TestJob
         Next
         iSelected = 0
     End Sub
+
+    ' Writes the test cabinet, an ADF file, and returns its path.
+    Function WriteAdf() As String
+        Dim sAdf As String = IO.Path.Combine(IO.Path.GetTempPath(), "hc-test-invoices.adf")
+        IO.File.WriteAllLines(sAdf, {"[DN31]", "displayname=Invoices", "[FIELDS]", "count=5", "1=InvoiceNo,12", "2=Customer,13",
+            "3=Process,20", "4=Year,30", "5=Date,64", "[DOCS]", "count=5",
+            "1=12,4711,13,Jones,20,P-100,30,2023", "2=12,4712,13,Smith,20,P-100,30,2024", "3=12,4713,13,Jones,20,P-200,30,2024",
+            "4=12,4714,13,Miller,20,P-200,30,2024", "5=12,4715,13,Miller,20,P-200,30,2023"})
+        Return sAdf
+    End Function
 End Module
