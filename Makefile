@@ -8,13 +8,16 @@ STUBS := $(CURDIR)/stubs
 REG := /etc/mono/registry/LocalMachine/software/docuware/docuware/500
 export MONO_IOMAP := all
 export LD_LIBRARY_PATH := $(STUBS)/bin:$(LD_LIBRARY_PATH)
-export PATH := $(STUBS)/bin:$(PATH)
+export PATH := $(STUBS)/bin:$(STUBS):$(PATH)
+# Lets Mono's Process.Start of an address reach xdg-open.
+SHELL_STUB := LD_PRELOAD=$(STUBS)/bin/libshell.so
 
 stubs:
 	mkdir -p stubs/bin $(REG)
 	gcc -O2 -shared -fPIC -o stubs/bin/libkernel32.so stubs/kernel32/kernel32.c
 	gcc -O2 -shared -fPIC -o stubs/bin/libdwtk.so stubs/dwtk/dwtk.c -Lstubs/bin -lkernel32 -Wl,-rpath,'$$ORIGIN'
 	gcc -O2 -shared -fPIC -o stubs/bin/libuser32.so stubs/user32/user32.c -lX11 -lpthread
+	gcc -O2 -shared -fPIC -o stubs/bin/libshell.so stubs/shell/shell.c -ldl
 	printf '<values>\n<value name="LOCALPATH" type="string">%s</value>\n</values>\n' '$(STUBS)/bin' > $(REG)/values.xml
 
 build: stubs
@@ -22,10 +25,10 @@ build: stubs
 	dotnet build 001_SecuLib/example/SecuLibExample.vbproj -nologo -v q
 
 test: build
-	xvfb-run -a mono $(XUNIT) 002_HotConnect/tests/bin/Debug/net48/Tests.dll -parallel none
+	xvfb-run -a env $(SHELL_STUB) mono $(XUNIT) 002_HotConnect/tests/bin/Debug/net48/Tests.dll -parallel none
 
 run: build
-	cd $(OUT) && if [ -n "$$DISPLAY" ]; then mono HotConnect.exe; else xvfb-run -a mono HotConnect.exe; fi
+	cd $(OUT) && if [ -n "$$DISPLAY" ]; then $(SHELL_STUB) mono HotConnect.exe; else xvfb-run -a env $(SHELL_STUB) mono HotConnect.exe; fi
 
 example: build
 	mono 001_SecuLib/example/bin/Debug/net48/SecuLibExample.exe

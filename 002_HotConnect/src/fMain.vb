@@ -76,6 +76,15 @@ Public Class fMain
                 If lSessionHandle < 0 Then Exit Sub
                 SearchDocument(iSelected, v, sSearch, lSessionHandle)
                 FreeDocuWareHandle(lSessionHandle, False)
+            Case "3"
+                Process.Start(My.Settings.WebClientUrl(iSelected) & Uri.EscapeDataString(v))
+            Case "4"
+                Process.Start("https://www.google.com/search?q=" & Uri.EscapeDataString(v))
+            Case "5"
+                Clipboard.SetText(v)
+            Case "6"
+                Process.Start(GetJobArchivUrl(My.Settings.JAUrl(iSelected), My.Settings.JAUser(iSelected), My.Settings.JASignature(iSelected),
+                    My.Settings.JAResultID(iSelected), My.Settings.WebFields(iSelected), sTOb(My.Settings.WildCards(iSelected)), v))
         End Select
     End Sub
 
