@@ -24,6 +24,15 @@ Namespace My
         End Sub
 #End If
 
+        ' Mono writes a value that is still the default, or was only changed in place (a collection), as empty:
+        ' each value is assigned again so that it is written.
+        Public Overrides Sub Save()
+            For Each value As Global.System.Configuration.SettingsPropertyValue In PropertyValues
+                value.PropertyValue = value.PropertyValue
+            Next
+            MyBase.Save()
+        End Sub
+
         Public Shared ReadOnly Property [Default]() As MySettings
             Get
 #If _MyType = "WindowsForms" Then
