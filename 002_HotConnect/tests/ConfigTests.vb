@@ -34,6 +34,8 @@ Public Class ConfigTests
         f.jaResultID.Value = 7
         f.lbWF.Text = "Invoice"
         f.bApply.PerformClick()
+        ' What a restart reads: the saved user settings.
+        HotConnect.My.MySettings.Default.Reload()
         With HotConnect.My.MySettings.Default
             Assert.Equal({"First", "Lookup"}, .Jobs.Cast(Of String))
             Assert.Equal({"6", CStr(Keys.F Or Keys.Control Or Keys.Alt), "1", "4", "2", "0", "1", "7", "Invoice"},
