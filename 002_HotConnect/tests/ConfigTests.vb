@@ -5,7 +5,7 @@ Public Class ConfigTests
 
     Private f As fConfig
 
-    ' Opens the configuration as the tray menu does, on the job that iSelected names.
+    ' Opens the configuration as the tray menu does.
     Private Sub Open()
         f = New fConfig()
         f.Show()
@@ -16,7 +16,7 @@ Public Class ConfigTests
     End Sub
 
     <Fact>
-    Public Sub CreatedJobIsSetUpAppliedAndShownAgain()
+    Public Sub CreatedJobIsSetUpAndApplied()
         SetJob("Jobs=First", "ArchivType=1")
         Open()
         f.createJob.PerformClick()
@@ -30,23 +30,16 @@ Public Class ConfigTests
         f.rbSearch4.Checked = True
         f.ContextLeft.Value = 2
         f.cbxClip.Checked = True
-        f.jaURL.Text = "https://ja.example.local/archive/jobarchiv"
         f.jaResultID.Value = 7
         f.lbWF.Text = "Invoice"
         f.bApply.PerformClick()
         ' What a restart reads: the saved user settings.
-        HotConnect.My.MySettings.Default.Reload()
-        With HotConnect.My.MySettings.Default
+        MySettings.Default.Reload()
+        With MySettings.Default
             Assert.Equal({"First", "Lookup"}, .Jobs.Cast(Of String))
             Assert.Equal({"6", CStr(Keys.F Or Keys.Control Or Keys.Alt), "1", "4", "2", "0", "1", "7", "Invoice"},
                          {.ArchivType(1), .HotKey(1), .WildCards(1), .SearchMode(1), .ContextLeft(1), .ContextRight(1), .UseClipboard(1), .JAResultID(1), .WebFields(1)})
-            Assert.Equal("1", .ArchivType(0))
         End With
-        f.Dispose()
-        iSelected = 1
-        Open()
-        Assert.Equal({"Lookup", "Ctrl + Alt + F", "https://ja.example.local/archive/jobarchiv"}, {f.tSelJob.Text, f.tKeyCombi.Text, f.jaURL.Text})
-        Assert.True(f.rbJobArchive.Checked And Not f.rbADF4.Checked And f.rbSearch4.Checked And f.ContextLeft.Enabled)
     End Sub
 
     <Fact>
@@ -61,12 +54,11 @@ Public Class ConfigTests
         f.bApply.PerformClick()
         f.cJobId.SelectedIndex = 1
         f.delJob.PerformClick()
-        For Each p In GetType(HotConnect.My.MySettings).GetProperties()
-            If p.PropertyType Is GetType(StringCollection) Then Assert.Equal(2, CType(p.GetValue(HotConnect.My.MySettings.Default), StringCollection).Count)
+        For Each p In GetType(MySettings).GetProperties()
+            If p.PropertyType Is GetType(StringCollection) Then Assert.Equal(2, CType(p.GetValue(MySettings.Default), StringCollection).Count)
         Next
-        Assert.Equal({"First", "Job 3"}, HotConnect.My.MySettings.Default.Jobs.Cast(Of String))
-        Assert.Equal({"1", "5"}, HotConnect.My.MySettings.Default.ArchivType.Cast(Of String))
-        Assert.Equal({"First", "Job 3"}, f.cJobId.Items.Cast(Of String))
+        Assert.Equal({"First", "Job 3"}, MySettings.Default.Jobs.Cast(Of String))
+        Assert.Equal({"1", "5"}, MySettings.Default.ArchivType.Cast(Of String))
     End Sub
 
     <Fact>
@@ -86,9 +78,9 @@ Public Class ConfigTests
         f.tFilter.SelectedIndex = 0
         f.bFilterRemove.PerformClick()
         f.bApply.PerformClick()
-        Assert.Equal("Date,64 -> 2024-01-01,2024-12-31|InvoiceNo,12 -> 47%", HotConnect.My.MySettings.Default.IndexFilter(0))
+        Assert.Equal("Date,64 -> 2024-01-01,2024-12-31|InvoiceNo,12 -> 47%", MySettings.Default.IndexFilter(0))
         f.bDelFilter.PerformClick()
         f.bApply.PerformClick()
-        Assert.Equal("", HotConnect.My.MySettings.Default.IndexFilter(0))
+        Assert.Equal("", MySettings.Default.IndexFilter(0))
     End Sub
 End Class

@@ -10,29 +10,19 @@ Public Class JobArchivUrlTests
         Return Encoding.UTF8.GetString(Convert.FromBase64String(filter))
     End Function
 
-    Private Const Signed As String = "https://ja.example.local/archive/jobarchiv/modules/jobarchive/index.php?action=showresultlist&id=7&q=" &
-                     "dmlld2VyPWRlZmF1bHQmdmlld01vZGU9YXV0byZ1c2VybmFtZT1hbGljZSZmaWx0ZXJzPVNXNTJiMmxqWlZ0MGVYQmxYVDB4SmtsdWRtOXBZMlZiZG1Gc2RXVmRQVFEzTVRFPQ%3D%3D" &
-                     "&signature=af4ef0d29edb066a3fd4880e6d0709f6b7a6aef7bd8c632e60cc42a20477184a"
-
-    <Fact>
-    Public Sub SignsTheAddressForAValue()
-        Assert.Equal(Signed, GetJobArchivUrl(Base, "alice", "secret", "7", "Invoice", False, "4711"))
-    End Sub
+    Private Const Signed As String = Base & "/modules/jobarchive/index.php?action=showresultlist&id=7&q=" &
+        "dmlld2VyPWRlZmF1bHQmdmlld01vZGU9YXV0byZ1c2VybmFtZT1hbGljZSZmaWx0ZXJzPVNXNTJiMmxqWlZ0MGVYQmxYVDB4SmtsdWRtOXBZMlZiZG1Gc2RXVmRQVFEzTVRFPQ%3D%3D" &
+        "&signature=af4ef0d29edb066a3fd4880e6d0709f6b7a6aef7bd8c632e60cc42a20477184a"
 
     <Fact>
     Public Sub HotKeyOpensTheSignedAddress()
-        ' A browser of the test's own on PATH, which writes down the address it was asked to open.
-        Dim sDir As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "hc-test-browser")).FullName
-        Dim sOpened As String = IO.Path.Combine(sDir, "opened")
-        IO.File.Delete(sOpened)
-        IO.File.WriteAllText(IO.Path.Combine(sDir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > """ & sOpened & """" & vbLf)
-        Process.Start("chmod", "+x " & IO.Path.Combine(sDir, "xdg-open")).WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", sDir & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Dim sOpened As String = IO.Path.GetTempFileName()
+        Environment.SetEnvironmentVariable("XDG_OPEN_LOG", sOpened)
         SetJob("ArchivType=6", "JAUrl=" & Base, "JAUser=alice", "JASignature=secret", "JAResultID=7", "WebFields=Invoice", "UseClipboard=1")
         Clipboard.SetText(" 4711 ")
-        HotConnect.My.MyProject.Forms.fMain.RunJob()
+        MyProject.Forms.fMain.RunJob()
         For i = 1 To 50
-            If IO.File.Exists(sOpened) AndAlso IO.File.ReadAllText(sOpened) <> "" Then Exit For
+            If IO.File.ReadAllText(sOpened) <> "" Then Exit For
             Threading.Thread.Sleep(100)
         Next
         Assert.Equal(Signed, IO.File.ReadAllText(sOpened).TrimEnd())

@@ -8,21 +8,18 @@ Public Class SearchTests
         Environment.SetEnvironmentVariable("DWTK_LOG", Log)
     End Sub
 
-    ' Runs the job on its hot key, with the value on the clipboard; returns what the archive client showed.
+    ' Runs the job as its hot key does; returns what the archive client showed.
     Private Function Run(value As String, ParamArray settings() As String) As String()
         SetJob({"ArchivType=1", "DW4Archiv=" & Adf, "Fields=Customer,13", "UseClipboard=1"}.Concat(settings).ToArray())
         Clipboard.SetText(value)
-        HotConnect.My.MyProject.Forms.fMain.RunJob()
+        MyProject.Forms.fMain.RunJob()
         Return File.ReadAllLines(Log)
     End Function
 
     <Fact>
-    Public Sub OneHitOpensTheViewer()
+    Public Sub OneHitOpensTheViewerSeveralTheResultList()
         Assert.Equal({"dwtk: viewer: Invoices document 2: 12=4712,13=Smith,20=P-100,30=2024"}, Run(" Smith "))
-    End Sub
-
-    <Fact>
-    Public Sub SeveralHitsOpenTheResultList()
+        File.Delete(Log)
         Assert.Equal({"dwtk: result list: Invoices document 1: 12=4711,13=Jones,20=P-100,30=2023",
                       "dwtk: result list: Invoices document 3: 12=4713,13=Jones,20=P-200,30=2024"}, Run("Jones"))
     End Sub
@@ -38,18 +35,11 @@ Public Class SearchTests
     <Fact>
     Public Sub NoHitGivesTheMessage()
         Dim title As String = Nothing
-        Dim closer As New Timer With {.Interval = 200}
-        AddHandler closer.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms
-                                        If f.GetType().Name = "MessageBoxForm" Then
-                                            closer.Stop()
-                                            title = f.Text
-                                            f.Close()
-                                            Exit For
-                                        End If
-                                    Next
-                                End Sub
-        closer.Start()
+        WhenShown(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm"),
+                  Sub(f)
+                      title = f.Text
+                      f.Close()
+                  End Sub)
         Assert.Empty(Run("Nobody"))
         Assert.Equal("HotConnect", title)
     End Sub

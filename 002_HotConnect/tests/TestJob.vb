@@ -3,14 +3,26 @@ Imports System.Collections.Specialized
 Module TestJob
     ' Makes job 0 the only job, with the given settings ("Name=value"); every other one is "".
     Sub SetJob(ParamArray settings() As String)
-        For Each p In GetType(HotConnect.My.MySettings).GetProperties()
-            If p.PropertyType Is GetType(StringCollection) Then p.SetValue(HotConnect.My.MySettings.Default, New StringCollection From {""})
+        For Each p In GetType(MySettings).GetProperties()
+            If p.PropertyType Is GetType(StringCollection) Then p.SetValue(MySettings.Default, New StringCollection From {""})
         Next
         For Each s In settings
             Dim kv = Split(s, "=", 2)
-            GetType(HotConnect.My.MySettings).GetProperty(kv(0)).SetValue(HotConnect.My.MySettings.Default, New StringCollection From {kv(1)})
+            GetType(MySettings).GetProperty(kv(0)).SetValue(MySettings.Default, New StringCollection From {kv(1)})
         Next
         iSelected = 0
+    End Sub
+
+    ' Once the window that find returns is shown, hands it to close, which reads and closes it.
+    Sub WhenShown(find As Func(Of Form), close As Action(Of Form))
+        Dim timer As New Timer With {.Interval = 200}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = find()
+                                   If f Is Nothing OrElse Not f.Visible Then Return
+                                   timer.Stop()
+                                   close(f)
+                               End Sub
+        timer.Start()
     End Sub
 
     ' Writes the test cabinet, an ADF file, and returns its path.
