@@ -84,6 +84,22 @@ Partial Public Class fConfig
         Return {rbSearch1, rbSearch2, rbSearch3, rbSearch4}
     End Function
 
+    ' A choice is stored as the number of its checked button, "0" for none.
+    Private Sub ShowChoice(buttons() As RadioButton, sValue As String)
+        For n = 0 To UBound(buttons)
+            buttons(n).Checked = (CStr(n + 1) = sValue)
+        Next
+    End Sub
+
+    Private Function Chosen(buttons() As RadioButton) As String
+        Return CStr(Array.FindIndex(buttons, Function(rb) rb.Checked) + 1)
+    End Function
+
+    ' The part after the last comma: the GUID of a cabinet item, the number of a field item.
+    Private Function LastPart(s As String) As String
+        Return Mid(s, InStrRev(s, ",") + 1)
+    End Function
+
     Private Sub fConfig_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         For i = 0 To UBound(sKeyName)
             sKeyName(i) = CType(i, Keys).ToString()
@@ -99,15 +115,13 @@ Partial Public Class fConfig
         If i < 0 Then Exit Sub
         With My.Settings
             tSelJob.Text = .Jobs(i)
-            For Each rb In ArchivTypes()
-                rb.Checked = (CStr(Array.IndexOf(ArchivTypes(), rb) + 1) = .ArchivType(i))
-            Next
+            ShowChoice(ArchivTypes(), .ArchivType(i))
             tDW4Archiv.Text = .DW4Archiv(i)
             FillFields("")
             cDW5Archives.SelectedIndex = -1
             If .DW5Archiv(i) <> "" Then
                 For Each sCabinet As String In cDW5Archives.Items
-                    If Mid(sCabinet, InStrRev(sCabinet, ",") + 1) = .DW5Archiv(i) Then cDW5Archives.SelectedItem = sCabinet
+                    If LastPart(sCabinet) = .DW5Archiv(i) Then cDW5Archives.SelectedItem = sCabinet
                 Next
                 If cDW5Archives.SelectedIndex < 0 Then cDW5Archives.SelectedIndex = cDW5Archives.Items.Add(.DW5Archiv(i))
             End If
@@ -123,9 +137,7 @@ Partial Public Class fConfig
             tKeyCode.Text = IIf((k And Keys.KeyCode) <> 0, sKeyName(k And Keys.KeyCode), "")
             ShowKeyCombi()
             cWildCards.Checked = sTOb(.WildCards(i))
-            For Each rb In SearchModes()
-                rb.Checked = (CStr(Array.IndexOf(SearchModes(), rb) + 1) = .SearchMode(i))
-            Next
+            ShowChoice(SearchModes(), .SearchMode(i))
             ContextLeft.Value = Val(.ContextLeft(i))
             ContextRight.Value = Val(.ContextRight(i))
             cWildCards_Click(cWildCards, EventArgs.Empty)
@@ -179,15 +191,15 @@ Partial Public Class fConfig
         Dim i As Integer = cJobId.SelectedIndex
         If i >= 0 Then
             With My.Settings
-                .ArchivType(i) = CStr(Array.FindIndex(ArchivTypes(), Function(rb) rb.Checked) + 1)
+                .ArchivType(i) = Chosen(ArchivTypes())
                 .DW4Archiv(i) = tDW4Archiv.Text
-                .DW5Archiv(i) = Mid(cDW5Archives.Text, InStrRev(cDW5Archives.Text, ",") + 1)
+                .DW5Archiv(i) = LastPart(cDW5Archives.Text)
                 .Fields(i) = String.Join("|", cFields.CheckedItems.Cast(Of String)())
                 .WebFields(i) = lbWF.Text
                 Dim k As Keys = Math.Max(Array.IndexOf(sKeyName, tKeyCode.Text), 0)
                 .HotKey(i) = CStr(k Or IIf(cCtrlKey.Checked, Keys.Control, 0) Or IIf(cAltKey.Checked, Keys.Alt, 0) Or IIf(cShiftKey.Checked, Keys.Shift, 0))
                 .WildCards(i) = bTOs(cWildCards.Checked)
-                .SearchMode(i) = CStr(Array.FindIndex(SearchModes(), Function(rb) rb.Checked) + 1)
+                .SearchMode(i) = Chosen(SearchModes())
                 .ContextLeft(i) = CStr(ContextLeft.Value)
                 .ContextRight(i) = CStr(ContextRight.Value)
                 .ForceResult(i) = bTOs(cForceResult.Checked)
@@ -282,13 +294,13 @@ Partial Public Class fConfig
         Dim lSessionHandle As Integer = GetDocuWareHandle("", "")
         If lSessionHandle < 0 Then Exit Sub
         Dim sArchive As String = New String(vbNullChar, 256)
-        Dim lStatus As Integer = DWTKGetADFFileFromGUID(lSessionHandle, Mid(cDW5Archives.Text, InStrRev(cDW5Archives.Text, ",") + 1), sArchive, 256)
+        Dim lStatus As Integer = DWTKGetADFFileFromGUID(lSessionHandle, LastPart(cDW5Archives.Text), sArchive, 256)
         FreeDocuWareHandle(lSessionHandle, False)
         If lStatus >= 0 Then FillFields(Replace(sArchive, vbNullChar, ""))
     End Sub
 
     Private Sub bFilterAdd_Click(sender As Object, e As EventArgs) Handles bFilterAdd.Click
-        Dim iNumber As Integer = Val(Mid(tFilterField.Text, InStrRev(tFilterField.Text, ",") + 1))
+        Dim iNumber As Integer = Val(LastPart(tFilterField.Text))
         tFilter.Items.Add(tFilterField.Text & " -> " & tFilterValue.Text & IIf(iNumber >= 64 And iNumber <= 127, "," & tFilterValueTo.Text, ""))
     End Sub
 

@@ -39,19 +39,21 @@ static const char *handler(void)
 
 int access(const char *path, int mode)
 {
-    if (address(path) && handler()) path = handler();
+    const char *open;
+    if (address(path) && (open = handler())) path = open;
     return ((int (*)(const char *, int))dlsym(RTLD_NEXT, "access"))(path, mode);
 }
 
 int stat(const char *path, struct stat *buf)
 {
-    if (address(path) && handler()) path = handler();
+    const char *open;
+    if (address(path) && (open = handler())) path = open;
     return ((int (*)(const char *, struct stat *))dlsym(RTLD_NEXT, "stat"))(path, buf);
 }
 
 int execve(const char *path, char *const argv[], char *const envp[])
 {
-    const char *url = address(path), *open = handler();
+    const char *url = address(path), *open = url ? handler() : NULL;
     if (url && open) {
         char *const args[] = { (char *)open, (char *)url, NULL };
         return ((int (*)(const char *, char *const[], char *const[]))dlsym(RTLD_NEXT, "execve"))(open, args, envp);
