@@ -15,7 +15,7 @@ Module mJR
         Dim completeUrl As String
         Dim signature As String
 
-        Dim filters() As String = Split(filterFields, vbNewLine)
+        Dim filters() As String = Split(Replace(filterFields, vbCr, ""), vbLf)
         For Each field In filters
             Dim v As String = ""
             If testMode.Equals(True) Then

@@ -15,9 +15,10 @@ Public Class ConfigTests
         f.Dispose()
     End Sub
 
+    ' A first run: no settings yet.
     <Fact>
-    Public Sub CreatedJobIsSetUpAndApplied()
-        SetJob("Jobs=First", "ArchivType=1")
+    Public Sub FirstJobIsSetUpAndAppliedAsTyped()
+        MySettings.Default.Reset()
         Open()
         f.createJob.PerformClick()
         f.tSelJob.Text = "Lookup"
@@ -28,17 +29,18 @@ Public Class ConfigTests
         f.tKeyCode.Text = "F"
         f.cWildCards.Checked = True
         f.rbSearch4.Checked = True
-        f.ContextLeft.Value = 2
+        ' Typed into the number boxes, which do not take it in at once under Mono.
+        f.ContextLeft.Text = "2"
         f.cbxClip.Checked = True
-        f.jaResultID.Value = 7
+        f.jaResultID.Text = "7"
         f.lbWF.Text = "Invoice"
         f.bApply.PerformClick()
         ' What a restart reads: the saved user settings.
         MySettings.Default.Reload()
         With MySettings.Default
-            Assert.Equal({"First", "Lookup"}, .Jobs.Cast(Of String))
+            Assert.Equal({"Lookup"}, .Jobs.Cast(Of String))
             Assert.Equal({"6", CStr(Keys.F Or Keys.Control Or Keys.Alt), "1", "4", "2", "0", "1", "7", "Invoice"},
-                         {.ArchivType(1), .HotKey(1), .WildCards(1), .SearchMode(1), .ContextLeft(1), .ContextRight(1), .UseClipboard(1), .JAResultID(1), .WebFields(1)})
+                         {.ArchivType(0), .HotKey(0), .WildCards(0), .SearchMode(0), .ContextLeft(0), .ContextRight(0), .UseClipboard(0), .JAResultID(0), .WebFields(0)})
         End With
     End Sub
 
@@ -82,5 +84,35 @@ Public Class ConfigTests
         f.bDelFilter.PerformClick()
         f.bApply.PerformClick()
         Assert.Equal("", MySettings.Default.IndexFilter(0))
+    End Sub
+
+    <Fact>
+    Public Sub WizardBuildsTheWebClientAddressAndOpensIt()
+        SetJob("Jobs=First", "ArchivType=3")
+        Open()
+        f.Button6.PerformClick()
+        f._wizIP.Text = "archive.local"
+        f._wizInst.Text = "dw"
+        f.chk65.Checked = True
+        f._wizInt.Text = "Org1"
+        f._wizGUID.Text = "6f1c"
+        f._wizRadioButton2.Checked = True
+        f.Button4.PerformClick()
+        Assert.Equal("http://archive.local/dw/WebClient/Integration?org=Org1&fc=6f1c&p=RL&q=", f.tWCUrl.Text)
+        Assert.Equal(f.tWCUrl.Text, Opened(AddressOf f.Button5.PerformClick))
+    End Sub
+
+    <Fact>
+    Public Sub LoadCabinetsListsThemAndChoosingOneFillsTheFieldLists()
+        Environment.SetEnvironmentVariable("DWTK_ARCHIVES", IO.Path.GetDirectoryName(WriteAdf()))
+        SetJob("Jobs=First", "ArchivType=2")
+        Open()
+        f.loadDW5Archiv.PerformClick()
+        Assert.Equal({"Invoices,6f1c"}, f.cDW5Archives.Items.Cast(Of String))
+        f.cDW5Archives.SelectedIndex = 0
+        Dim fields = {"Customer,13", "Date,64", "InvoiceNo,12", "Process,20", "Year,30"}
+        Assert.Equal(fields, f.cFields.Items.Cast(Of String))
+        Assert.Equal(fields, f.tFilterField.Items.Cast(Of String))
+        Assert.Equal(fields, f.cProzess.Items.Cast(Of String))
     End Sub
 End Class

@@ -16,16 +16,33 @@ Public Class JobArchivUrlTests
 
     <Fact>
     Public Sub HotKeyOpensTheSignedAddress()
-        Dim sOpened As String = IO.Path.GetTempFileName()
-        Environment.SetEnvironmentVariable("XDG_OPEN_LOG", sOpened)
         SetJob("ArchivType=6", "JAUrl=" & Base, "JAUser=alice", "JASignature=secret", "JAResultID=7", "WebFields=Invoice", "UseClipboard=1")
         Clipboard.SetText(" 4711 ")
-        MyProject.Forms.fMain.RunJob()
-        For i = 1 To 50
-            If IO.File.ReadAllText(sOpened) <> "" Then Exit For
-            Threading.Thread.Sleep(100)
-        Next
-        Assert.Equal(Signed, IO.File.ReadAllText(sOpened).TrimEnd())
+        Assert.Equal(Signed, Opened(AddressOf MyProject.Forms.fMain.RunJob))
+    End Sub
+
+    ' Under Mono the fields box gives its lines separated by LF alone.
+    <Fact>
+    Public Sub FieldsBoxLinesAreOneFieldEachForTestButtonAndHotKey()
+        Const Both As String = "Invoice[type]=1&Invoice[value]=4711&Customer[type]=1&Customer[value]=4711"
+        SetJob("Jobs=First", "ArchivType=6", "JAUrl=" & Base, "UseClipboard=1")
+        Using f As New fConfig()
+            f.Show()
+            f.lbWF.Text = "Invoice" & vbLf & "Customer"
+            f.TabControl.SelectedTab = f.tpJobArchiv
+            ' The test button asks for a value per field.
+            WhenShown(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(w) w.GetType() Is GetType(Form)),
+                      Sub(w)
+                          w.Controls.OfType(Of TextBox).Single().Text = "4711"
+                          w.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+                      End Sub, 2)
+            f.Button7.PerformClick()
+            Assert.Equal(Both, Filters(f.jaTest.Text))
+            f.bApply.PerformClick()
+        End Using
+        MySettings.Default.Reload()
+        Clipboard.SetText("4711")
+        Assert.Equal(Both, Filters(Opened(AddressOf MyProject.Forms.fMain.RunJob)))
     End Sub
 
     <Fact>

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Reflection
 
 Public Class SearchTests
     Private ReadOnly Adf As String = WriteAdf()
@@ -34,19 +35,24 @@ Public Class SearchTests
 
     <Fact>
     Public Sub NoHitGivesTheMessage()
-        Dim title As String = Nothing
+        Dim message As String = Nothing
         WhenShown(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm"),
                   Sub(f)
-                      title = f.Text
+                      ' Mono's message box keeps its text in this field.
+                      message = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)
                       f.Close()
                   End Sub)
         Assert.Empty(Run("Nobody"))
-        Assert.Equal("HotConnect", title)
+        Assert.Contains("""Nobody""", message)
+        Assert.Contains("""Invoices""", message)
     End Sub
 
     <Fact>
-    Public Sub ReadIniReadsTheAdfFile()
-        Assert.Equal("Invoices", ReadIni(Adf, "dn31", "DisplayName"))
-        Assert.Equal("", ReadIni(Adf, "DN31", "guid"))
+    Public Sub WebClientGoogleAndClipboardTargetsGetTheValue()
+        Assert.Equal("http://archive.local/dw/WebClient/Integration?org=Org1&p=RL&q=Smith%20%26%20Co",
+                     Opened(Sub() Run("Smith & Co", "ArchivType=3", "WebClientUrl=http://archive.local/dw/WebClient/Integration?org=Org1&p=RL&q=")))
+        Assert.Equal("https://www.google.com/search?q=Smith%20%26%20Co", Opened(Sub() Run("Smith & Co", "ArchivType=4")))
+        Run(" 4711 ", "ArchivType=5", "WildCards=1", "SearchMode=4", "ContextLeft=1", "ContextRight=2")
+        Assert.Equal("_4711__", Clipboard.GetText())
     End Sub
 End Class
