@@ -1,4 +1,4 @@
-# make test: builds everything, stand-ins included, and runs all tests.
+# make test: builds everything, stand-ins included, and runs all tests, in a UTF-8 locale.
 # make run: starts the program (under Xvfb when there is no display).
 # make example: runs the SecuLib example.
 OUT := 002_HotConnect/src/bin/Debug/net48
@@ -25,7 +25,7 @@ build: stubs
 	dotnet build 001_SecuLib/example/SecuLibExample.vbproj -nologo -v q
 
 test: build
-	xvfb-run -a env $(SHELL_STUB) mono $(XUNIT) 002_HotConnect/tests/bin/Debug/net48/Tests.dll -parallel none
+	xvfb-run -a env LANG=C.UTF-8 $(SHELL_STUB) mono $(XUNIT) 002_HotConnect/tests/bin/Debug/net48/Tests.dll -parallel none
 
 run: build
 	cd $(OUT) && if [ -n "$$DISPLAY" ]; then $(SHELL_STUB) mono HotConnect.exe; else xvfb-run -a env $(SHELL_STUB) mono HotConnect.exe; fi

@@ -167,17 +167,16 @@ Module mFN
     End Function
 
     ''' <summary>
-    ''' Errors are swallowed and the return value is never set, so callers always get 0. The same
-    ''' handle value is used to end DocuWare after it has been freed.
+    ''' Errors are swallowed and the return value is never set, so callers always get 0.
     ''' </summary>
     Public Function FreeDocuWareHandle(lSessionHandle As Integer, bEndDw As Boolean) As Integer
         Try
             DWTKEndArchiveOperation(lSessionHandle)
-            DWTKFreeSessionHandle(lSessionHandle)
             If bEndDw Then
                 DWTKEndDocuWare(lSessionHandle)
                 SetReg(0)
             End If
+            DWTKFreeSessionHandle(lSessionHandle)
         Catch ex As Exception
 
         End Try
@@ -238,7 +237,12 @@ Module mFN
         '############## NO process - in case of force result directly execute search ##########
         If sTOb(My.Settings.ForceResult(JobID)) Then
             lStatus = DWTKSearchDocument(lSessionHandle, sArchive, 0, -1, sSearch, lResultHandle)
-            Return False
+            fStatus.Dispose()
+            If lStatus < 0 Then
+                WriteLog(IIf(Lang = "en", "Error searching in file cabinet ", "Fehler bei der Suche im Archiv ") & lStatus)
+                Return False
+            End If
+            Return True
         Else
 
             lStatus = DWTKSearchDocument(lSessionHandle, sArchive, 0, 0, sSearch, lResultHandle)
@@ -258,6 +262,7 @@ Module mFN
                 lStatus = DWTKGetResultCount(lSessionHandle, lResultHandle)
                 If lStatus < 0 Then
                     WriteLog(IIf(Lang = "en", "Error getting result count", "Fehler beim Ermitteln der Trefferanzahl ") & lStatus)
+                    lStatus = DWTKFreeResultListHandle(lSessionHandle, lResultHandle)
                     Return False
                 Else
                     If lStatus = 0 Then
@@ -314,6 +319,7 @@ Module mFN
             lStatus = DWTKGetResultCount(lSessionHandle, lResultHandle)
             If lStatus < 0 Then
                 WriteLog(IIf(Lang = "en", "Error getting result count ", "Fehler beim Ermitteln der Treffernazahl ") & lStatus)
+                lStatus = DWTKFreeResultListHandle(lSessionHandle, lResultHandle)
                 Return False
             End If
             If sTOb(My.Settings.ForceResult(JobID)) And lStatus > 0 Then lStatus = 2
@@ -333,6 +339,7 @@ Module mFN
                 fStatus.Dispose()
                 If lStatus < 0 Then
                     WriteLog(IIf(Lang = "en", "Error opening document ", "Fehler beim Anzeigen des Dokuments ") & lStatus)
+                    lStatus = DWTKFreeResultListHandle(lSessionHandle, lResultHandle)
                     Return False
                 End If
                 lStatus = DWTKFreeResultListHandle(lSessionHandle, lResultHandle)

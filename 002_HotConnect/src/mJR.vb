@@ -35,17 +35,17 @@ Module mJR
 
             ' Any "%" in the value selects type 3, so with wildCards set every field gets type 3.
             If v.Contains("%").Equals(True) Then
-                filterString = filterString & field & "[type]=3&" & field & "[value]=" & v & "&"
+                filterString = filterString & field & "[type]=3&" & field & "[value]=" & WebUtility.UrlEncode(v) & "&"
             Else
-                filterString = filterString & field & "[type]=1&" & field & "[value]=" & v & "&"
+                filterString = filterString & field & "[type]=1&" & field & "[value]=" & WebUtility.UrlEncode(v) & "&"
             End If
         Next
         If userName = "" Then
             userName = Environment.UserName.ToString
         End If
         filterBase64 = Convert.ToBase64String(Encoding.Default.GetBytes(filterString.TrimEnd("&"c)))
-        qBase64 = "viewer=default&viewMode=auto&username=" & userName & "&filters=" & filterBase64
-        ' Base64 can contain "+", "/" and "=", so it is URL-encoded before going into the query.
+        qBase64 = "viewer=default&viewMode=auto&username=" & userName & "&filters=" & WebUtility.UrlEncode(filterBase64)
+        ' Base64 can contain "+", "/" and "=", so it is URL-encoded before going into each query.
         qBase64 = WebUtility.UrlEncode((Convert.ToBase64String(Encoding.Default.GetBytes(qBase64))))
         completeUrl = actionUrl & "/modules/jobarchive/index.php?action=showresultlist&id=" & resultID & "&q=" & qBase64
         ' Only the part after mainUrl is signed, so the host is not covered by the signature.

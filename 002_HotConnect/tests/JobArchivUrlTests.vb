@@ -3,16 +3,16 @@ Imports System.Text
 Public Class JobArchivUrlTests
     Private Const Base As String = "https://ja.example.local/archive/jobarchiv"
 
-    ' The filter part of the address, decoded from its two layers of Base64.
+    ' The filter part of the address, decoded from its two layers of Base64 as the server reads each query.
     Private Shared Function Filters(url As String) As String
         Dim q = Net.WebUtility.UrlDecode(Split(Split(url, "&q=")(1), "&signature=")(0))
-        Dim filter = Split(Encoding.UTF8.GetString(Convert.FromBase64String(q)), "&filters=")(1)
+        Dim filter = Net.WebUtility.UrlDecode(Split(Encoding.UTF8.GetString(Convert.FromBase64String(q)), "&filters=")(1))
         Return Encoding.UTF8.GetString(Convert.FromBase64String(filter))
     End Function
 
     Private Const Signed As String = Base & "/modules/jobarchive/index.php?action=showresultlist&id=7&q=" &
-        "dmlld2VyPWRlZmF1bHQmdmlld01vZGU9YXV0byZ1c2VybmFtZT1hbGljZSZmaWx0ZXJzPVNXNTJiMmxqWlZ0MGVYQmxYVDB4SmtsdWRtOXBZMlZiZG1Gc2RXVmRQVFEzTVRFPQ%3D%3D" &
-        "&signature=af4ef0d29edb066a3fd4880e6d0709f6b7a6aef7bd8c632e60cc42a20477184a"
+        "dmlld2VyPWRlZmF1bHQmdmlld01vZGU9YXV0byZ1c2VybmFtZT1hbGljZSZmaWx0ZXJzPVNXNTJiMmxqWlZ0MGVYQmxYVDB4SmtsdWRtOXBZMlZiZG1Gc2RXVmRQVFEzTVRFJTNE" &
+        "&signature=a4c3d605bc56ce54011af63ee6ac775683154380ce5a0bfbb8e7a3def3bfe815"
 
     <Fact>
     Public Sub HotKeyOpensTheSignedAddress()
@@ -47,9 +47,12 @@ Public Class JobArchivUrlTests
 
     <Fact>
     Public Sub WildCardsAndPercentSelectTheLikeType()
-        Assert.Equal("Invoice[type]=3&Invoice[value]=%4711%&Customer[type]=3&Customer[value]=%4711%",
+        Assert.Equal("Invoice[type]=3&Invoice[value]=%254711%25&Customer[type]=3&Customer[value]=%254711%25",
                      Filters(GetJobArchivUrl(Base, "alice", "secret", "7", "Invoice" & vbNewLine & "Customer", True, "4711")))
-        Assert.Equal("Invoice[type]=3&Invoice[value]=47%",
+        Assert.Equal("Invoice[type]=3&Invoice[value]=47%25",
                      Filters(GetJobArchivUrl(Base, "alice", "secret", "7", "Invoice", False, "47%")))
+        ' In UTF-8 this field name gives a "+" in the filters' Base64.
+        Assert.Equal("Πελάτης[type]=1&Πελάτης[value]=4711",
+                     Filters(GetJobArchivUrl(Base, "alice", "secret", "7", "Πελάτης", False, "4711")))
     End Sub
 End Class

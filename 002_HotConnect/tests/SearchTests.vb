@@ -23,6 +23,9 @@ Public Class SearchTests
         File.Delete(Log)
         Assert.Equal({"dwtk: result list: Invoices document 1: 12=4711,13=Jones,20=P-100,30=2023",
                       "dwtk: result list: Invoices document 3: 12=4713,13=Jones,20=P-200,30=2024"}, Run("Jones"))
+        File.Delete(Log)
+        Assert.Equal({"dwtk: result list: Invoices document 2: 12=4712,13=Smith,20=P-100,30=2024"}, Run(" Smith ", "ForceResult=1"))
+        Assert.False(MyProject.Forms.fStatus.Visible)
     End Sub
 
     <Fact>
