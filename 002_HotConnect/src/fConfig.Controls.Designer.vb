@@ -1,6 +1,70 @@
 Partial Class fConfig
     Inherits System.Windows.Forms.Form
 
+    Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents RichTextBox1 As RichTextBox
+    Friend WithEvents RichTextBox3 As RichTextBox
+    Friend WithEvents bCancel As Button
+    Friend WithEvents bApply As Button
+    Friend WithEvents bSave As Button
+    Friend WithEvents cJobId As ComboBox
+    Friend WithEvents createJob As Button
+    Friend WithEvents delJob As Button
+    Friend WithEvents label4 As Label
+    Friend WithEvents tSelJob As TextBox
+    Friend WithEvents bRename As Button
+    Friend WithEvents RichTextBox5 As RichTextBox
+    Friend WithEvents tChecked As TextBox
+    Friend WithEvents FolderBrowserDialog As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents cShiftKey As CheckBox
+    Friend WithEvents tKeyCode As TextBox
+    Friend WithEvents cAltKey As CheckBox
+    Friend WithEvents cCtrlKey As CheckBox
+    Friend WithEvents RichTextBox6 As RichTextBox
+    Friend WithEvents CheckBox1 As CheckBox
+    Friend WithEvents Label5 As Label
+    Friend WithEvents TextBox1 As TextBox
+    Friend WithEvents Button1 As Button
+    Friend WithEvents TextBox2 As TextBox
+    Friend WithEvents Button2 As Button
+    Friend WithEvents Button3 As Button
+    Friend WithEvents ListBox1 As ListBox
+    Friend WithEvents Label6 As Label
+    Friend WithEvents Label7 As Label
+    Friend WithEvents ComboBox1 As ComboBox
+    Friend WithEvents TabPage4 As TabPage
+    Friend WithEvents GroupBox3 As GroupBox
+    Friend WithEvents RichTextBox8 As RichTextBox
+    Friend WithEvents GroupBox4 As GroupBox
+    Friend WithEvents Button5 As Button
+    Friend WithEvents Label14 As Label
+    Friend WithEvents tWCUrl As TextBox
+    Friend WithEvents Label15 As Label
+    Friend WithEvents TabPage3 As TabPage
+    Friend WithEvents Label10 As Label
+    Friend WithEvents FilterHelp As GroupBox
+    Friend WithEvents RichTextBox4 As RichTextBox
+    Friend WithEvents IndexFilterGroup As GroupBox
+    Friend WithEvents cUseFilterProcess As CheckBox
+    Friend WithEvents lTo As Label
+    Friend WithEvents tFilterValueTo As TextBox
+    Friend WithEvents bDelFilter As Button
+    Friend WithEvents tFilterValue As TextBox
+    Friend WithEvents bFilterRemove As Button
+    Friend WithEvents bFilterAdd As Button
+    Friend WithEvents tFilter As ListBox
+    Friend WithEvents Label13 As Label
+    Friend WithEvents lFrom As Label
+    Friend WithEvents tFilterField As ComboBox
+    Friend WithEvents cUseIndexFilter As CheckBox
+    Friend WithEvents TabPage1 As TabPage
+    Friend WithEvents G4 As GroupBox
+    Friend WithEvents cUseProcess As CheckBox
+    Friend WithEvents Label2 As Label
+    Friend WithEvents cProzess As ComboBox
+    Friend WithEvents G3 As GroupBox
+    Friend WithEvents rbSearch4 As RadioButton
+    Friend WithEvents cForceResult As CheckBox
     Friend WithEvents cWildCards As System.Windows.Forms.CheckBox
     Friend WithEvents rbSearch2 As System.Windows.Forms.RadioButton
     Friend WithEvents rbSearch3 As System.Windows.Forms.RadioButton
