@@ -11,12 +11,12 @@ Module mFN
     ''' </summary>
     Private Lang As String = Thread.CurrentThread.CurrentUICulture.TwoLetterISOLanguageName
     Public Function GetDocuWareHandle(sUser As String, sPwd As String, Optional lPreSession As Integer = 0) As Integer
-        Dim lStatus, lMode, lResult As Integer
+        Dim lStatus, lSessionHandle, lResult As Integer
         Dim sLocalPath4, sLocalPath5, sPath As String
         sLocalPath4 = ""
         sLocalPath5 = ""
         sPath = ""
-        Dim sLocalPath2 As String
+        Dim sLocalPath As String
         Dim rKey As RegistryKey
         Try
             rKey = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\DOCUWARE\DOCUWARE\500", False)
@@ -56,15 +56,15 @@ Module mFN
         End Try
         ' Backslashes are trimmed from both ends so the PATH check matches with or without a
         ' trailing backslash.
-        sLocalPath4 = sLocalPath4.Trim(Chr(92))
-        sLocalPath5 = sLocalPath5.Trim(Chr(92))
+        sLocalPath4 = sLocalPath4.Trim("\"c)
+        sLocalPath5 = sLocalPath5.Trim("\"c)
         ' A version 5 installation takes precedence over version 4.
         If sLocalPath5 <> "" Then
-            sLocalPath2 = sLocalPath5
+            sLocalPath = sLocalPath5
         Else
-            sLocalPath2 = sLocalPath4
+            sLocalPath = sLocalPath4
         End If
-        If sLocalPath2 = "" Then
+        If sLocalPath = "" Then
             MsgBox(IIf(Lang = "en", "No DocuWare installation found on your system.", "Es wurde keine DocuWare Installation auf Ihrem System gefunden.") _
              , MsgBoxStyle.Critical)
             ' Hide the tray icon before End, or it can stay in the tray after the process is gone.
@@ -74,8 +74,8 @@ Module mFN
 
         'DocuWare path in PATH
         Try
-            If InStr(UCase(sPath), UCase(sLocalPath2)) < 1 And InStr(UCase(sPath), UCase(sLocalPath2 & Chr(92))) < 1 Then
-                sPath = sLocalPath2
+            If InStr(UCase(sPath), UCase(sLocalPath)) < 1 And InStr(UCase(sPath), UCase(sLocalPath & "\")) < 1 Then
+                sPath = sLocalPath
                 ' The two-argument SetEnvironmentVariable changes the PATH of this process only.
                 Environment.SetEnvironmentVariable("PATH", "%SystemRoot%\system32;%SystemRoot%;" & sPath)
             End If
@@ -90,12 +90,12 @@ Module mFN
         End If
 
         'get DW handle
-        lMode = lPreSession
+        lSessionHandle = lPreSession
 
         ' A positive lPreSession reuses that session. Only zero or less creates a new handle.
-        If lMode < 1 Then
+        If lSessionHandle < 1 Then
             Try
-                lStatus = DWTKGetSessionHandle(0, lMode)
+                lStatus = DWTKGetSessionHandle(0, lSessionHandle)
                 If lStatus < 0 Then
                     WriteLog(IIf(Lang = "en", "Error creating toolkit instance ", "Fehler beim Erzeugen der Toolkit Instanz ") & lStatus)
                     GetDocuWareHandle = -1
@@ -112,7 +112,7 @@ Module mFN
         ' means the client is not running.
         If sLocalPath5 <> "" Then
             Try
-                lStatus = DWTKIsDocuWareRunning(lMode, lResult)
+                lStatus = DWTKIsDocuWareRunning(lSessionHandle, lResult)
                 If lStatus < 0 Then
                     WriteLog(IIf(Lang = "en", "Error checking if DocuWare is running", "Fehler beim Prüfen ob DocuWare läuft ") & lStatus)
                     GetDocuWareHandle = -1
@@ -125,7 +125,7 @@ Module mFN
             End Try
         Else
             Try
-                lStatus = DWTKIsDW4Running(lMode, lResult)
+                lStatus = DWTKIsDW4Running(lSessionHandle, lResult)
                 If lStatus < 0 Then
                     WriteLog(IIf(Lang = "en", "Error checking if DocuWare is running", "Fehler beim Prüfen ob DocuWare läuft ") & lStatus)
                     GetDocuWareHandle = -1
@@ -141,7 +141,7 @@ Module mFN
         'start DocuWare if not running
         If lResult = 0 Then
             Try
-                lStatus = DWTKStartDocuWareEx(CInt(lMode), CStr(""), CStr(""), 45, 2)
+                lStatus = DWTKStartDocuWareEx(lSessionHandle, "", "", 45, 2)
                 If lStatus < 0 Then
                     WriteLog(IIf(Lang = "en", "Error starting DocuWare ", "Fehler beim Starten von DocuWare ") & lStatus)
                     GetDocuWareHandle = -1
@@ -156,14 +156,14 @@ Module mFN
 
         ' The status of this call is ignored. Only an exception makes the function fail.
         Try
-            lStatus = DWTKEndArchiveOperation(CInt(lMode))
+            lStatus = DWTKEndArchiveOperation(lSessionHandle)
         Catch ex As Exception
             MsgBox("7 " + ex.Message)
             GetDocuWareHandle = -1
             Exit Function
         End Try
         ' Returns the session handle, or -1 after an error has been reported.
-        GetDocuWareHandle = lMode
+        GetDocuWareHandle = lSessionHandle
     End Function
 
     ''' <summary>
@@ -228,8 +228,8 @@ Module mFN
             ' gives "12,abc,13,def,". Every even entry needs a comma or the lookup of element 1
             ' throws. An unpaired last entry is ignored.
             For i = 0 To UBound(sFilter) - 1 Step 2
-                Dim sFilter2() As String = Split(sFilter(i), ",")
-                sIndexFilter = sIndexFilter & sFilter2(1) & "," & sFilter(i + 1) & ","
+                Dim sFilterField() As String = Split(sFilter(i), ",")
+                sIndexFilter = sIndexFilter & sFilterField(1) & "," & sFilter(i + 1) & ","
             Next
             sSearch = sSearch & sIndexFilter
         End If
@@ -255,7 +255,7 @@ Module mFN
                 Dim sIndexData As New String(vbNullChar, 500)
                 Dim ProcessData() As String
                 Dim ProcessFields() As String = Split(My.Settings.ProcessField(JobID), ",")
-                Dim ProcessLeft As Integer
+                Dim i As Integer
 
                 ' The result count comes back as the status: below zero is an error, zero means no
                 ' hits.
@@ -274,7 +274,7 @@ Module mFN
                 End If
 
                 ' Reads the index data of the first hit only, into a 500-character buffer.
-                lStatus = DWTKGetIndexData(lSessionHandle, lResultHandle, 0, sIndexData, CInt(500))
+                lStatus = DWTKGetIndexData(lSessionHandle, lResultHandle, 0, sIndexData, 500)
                 If lStatus < 0 Then
                     WriteLog(IIf(Lang = "en", "Error getting process data ", "Fehler bei ermitteln des Prozesses ") & lStatus)
                     lStatus = DWTKFreeResultListHandle(lSessionHandle, lResultHandle)
@@ -286,17 +286,17 @@ Module mFN
                 sIndexData = Replace(sIndexData, vbNullChar, "")
                 sIndexData = Replace(sIndexData, "\,", "|")
                 ProcessData = Split(sIndexData, ",")
-                For ProcessLeft = 0 To UBound(ProcessData) - 1 Step 2
+                For i = 0 To UBound(ProcessData) - 1 Step 2
                     ' Only the second comma-separated item of ProcessField is used, so that
                     ' setting must hold at least two items.
-                    If ProcessData(ProcessLeft) = ProcessFields(1) Then
+                    If ProcessData(i) = ProcessFields(1) Then
                         ' Field numbers from 64 to 127 get the found value written twice in the
                         ' search string. All other numbers get it once.
                         If CInt(ProcessFields(1)) < 64 Or CInt(ProcessFields(1)) > 127 Then
-                            sSearch = ProcessFields(1) & "," & Replace(ProcessData(ProcessLeft + 1), "|", "\,") & ","
+                            sSearch = ProcessFields(1) & "," & Replace(ProcessData(i + 1), "|", "\,") & ","
                             Exit For
                         Else
-                            sSearch = ProcessFields(1) & "," & Replace(ProcessData(ProcessLeft + 1), "|", "\,") & "," & Replace(ProcessData(ProcessLeft + 1), "|", "\,") & ","
+                            sSearch = ProcessFields(1) & "," & Replace(ProcessData(i + 1), "|", "\,") & "," & Replace(ProcessData(i + 1), "|", "\,") & ","
                             Exit For
                         End If
                     End If
@@ -332,9 +332,9 @@ Module mFN
             ' With exactly one hit, OpenModeEdit decides between viewing and editing.
             If lStatus = 1 Then 'one document found process here and goto viewer
                 If My.Settings.OpenModeEdit = False Then
-                    lStatus = DWTKShowResult(CInt(lSessionHandle), lResultHandle, 0)
+                    lStatus = DWTKShowResult(lSessionHandle, lResultHandle, 0)
                 Else
-                    lStatus = DWTKEditResult(CInt(lSessionHandle), lResultHandle, 0)
+                    lStatus = DWTKEditResult(lSessionHandle, lResultHandle, 0)
                 End If
                 fStatus.Dispose()
                 If lStatus < 0 Then
@@ -394,14 +394,13 @@ Module mFN
     End Function
     Public Function ReadIni(sIniFile As String, sSection As String, sKey As String) As String
         Try
-            Dim sString, sDefault As String
-            Dim sResult As Integer
-            sString = New [String](vbNullChar, 256)
-            sDefault = ""
+            Dim sString As String
+            Dim iLength As Integer
+            sString = New String(vbNullChar, 256)
             ' The result is the number of characters copied, and Left cuts the buffer to that
             ' length. Values are limited to 256 characters.
-            sResult = GetPrivateProfileString(sSection, sKey, sDefault, sString, 256, sIniFile)
-            Return Left(sString, sResult)
+            iLength = GetPrivateProfileString(sSection, sKey, "", sString, 256, sIniFile)
+            Return Left(sString, iLength)
         Catch ex As Exception
             Return ""
         End Try
