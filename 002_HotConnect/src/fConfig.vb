@@ -101,7 +101,7 @@ Partial Public Class fConfig
     End Function
 
     ' The number that a number box shows: under Mono, its Value may not yet have taken in what was typed.
-    Private Function Shown(n As NumericUpDown) As String
+    Private Function ShownNumber(n As NumericUpDown) As String
         n.Value = Math.Min(Math.Max(CDec(Val(n.Text)), n.Minimum), n.Maximum)
         Return CStr(n.Value)
     End Function
@@ -206,8 +206,8 @@ Partial Public Class fConfig
                 .HotKey(i) = CStr(k Or IIf(cCtrlKey.Checked, Keys.Control, 0) Or IIf(cAltKey.Checked, Keys.Alt, 0) Or IIf(cShiftKey.Checked, Keys.Shift, 0))
                 .WildCards(i) = bTOs(cWildCards.Checked)
                 .SearchMode(i) = Chosen(SearchModes())
-                .ContextLeft(i) = Shown(ContextLeft)
-                .ContextRight(i) = Shown(ContextRight)
+                .ContextLeft(i) = ShownNumber(ContextLeft)
+                .ContextRight(i) = ShownNumber(ContextRight)
                 .ForceResult(i) = bTOs(cForceResult.Checked)
                 .UseClipboard(i) = bTOs(cbxClip.Checked)
                 .UseProcess(i) = bTOs(cUseProcess.Checked)
@@ -220,7 +220,7 @@ Partial Public Class fConfig
                 .JAUrl(i) = jaURL.Text
                 .JASignature(i) = jaSignature.Text
                 .JAUser(i) = jaUser.Text
-                .JAResultID(i) = Shown(jaResultID)
+                .JAResultID(i) = ShownNumber(jaResultID)
             End With
         End If
         My.Settings.Save()
@@ -334,7 +334,7 @@ Partial Public Class fConfig
     End Sub
 
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
-        jaTest.Text = GetJobArchivUrl(jaURL.Text, jaUser.Text, jaSignature.Text, Shown(jaResultID), lbWF.Text, cWildCards.Checked, "", True)
+        jaTest.Text = GetJobArchivUrl(jaURL.Text, jaUser.Text, jaSignature.Text, ShownNumber(jaResultID), lbWF.Text, cWildCards.Checked, "", True)
     End Sub
 
 End Class
